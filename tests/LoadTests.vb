@@ -1,0 +1,40 @@
+Public Class LoadTests
+    Inherits AddinTest
+
+    <Fact>
+    Public Sub FirstLoadWritesTheDefaultsShowsTheWelcomeScreenAndPlacesTheButton()
+        Load("Blatt1")
+
+        Assert.Equal({"A4-landscape", "A3-landscape", "A3-portrait", "A0-landscape", "Custom"}, Enumerable.Range(0, 5).Select(Function(row) global_var.configArray(row, 1)))
+        Assert.Equal("250", global_var.configArray(4, 2))
+        Assert.Equal("True", File.ReadAllText(Path.Combine(ConfigDir, "show_welcome.conf")).Trim())
+        Assert.True(global_var.splashScreenInstance.Visible)
+        Assert.Same(global_var.button1.ButtonDef, PanelButtons().Single())
+        Assert.True(global_var.button1.ButtonDef.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub BrokenShowWelcomeConfGivesTheErrorAndDisablesTheButton()
+        WriteConfigFile("show_welcome.conf", "vielleicht")
+
+        Assert.Equal(1, RunModal(Sub() Load("Blatt1")))
+        Assert.True(global_var.readConfFailed)
+        Assert.False(global_var.button1.ButtonDef.Enabled)
+        Assert.False(global_var.splashScreenInstance.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub UnloadResetsTheSharedState()
+        Load("Blatt1")
+        Dim welcome As welcomeScreen = global_var.splashScreenInstance
+        Unload()
+
+        Assert.False(global_var.config_written)
+        Assert.False(global_var.showSplash)
+        Assert.Equal("", global_var.defFilePath)
+        Assert.Null(global_var.configArray(0, 1))
+        Assert.True(welcome.IsDisposed)
+        Assert.Null(global_var.button1)
+    End Sub
+
+End Class
