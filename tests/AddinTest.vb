@@ -40,22 +40,25 @@ Public MustInherit Class AddinTest
     End Function
 
     ''' <summary>
-    ''' Runs the action. Each other window that opens meanwhile is handed to answer once; each
-    ''' message box is closed with messageResult. Returns how many message boxes were shown.
+    ''' Runs the action. Each message box that opens meanwhile is closed with messageResult;
+    ''' once none is open, each other modal window is handed to answer once. Returns how many message boxes were shown.
     ''' </summary>
     Protected Shared Function RunModal(ByVal action As Action, Optional ByVal answer As Action(Of Form) = Nothing, Optional ByVal messageResult As DialogResult = DialogResult.OK) As Integer
         Dim messages As Integer = 0
         Dim answered As New List(Of Form)
         Using timer As New Timer With {.Interval = 200}
             AddHandler timer.Tick, Sub()
-                                       For Each openForm As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form).ToList()
-                                           If openForm.GetType().Name = "MessageBoxForm" Then
-                                               messages += 1
-                                               openForm.DialogResult = messageResult
-                                           ElseIf openForm.Modal And Not answered.Contains(openForm) Then
-                                               answered.Add(openForm)
-                                               answer(openForm)
-                                           End If
+                                       Dim openForms As List(Of Form) = System.Windows.Forms.Application.OpenForms.Cast(Of Form).ToList()
+                                       Dim messageBoxes As List(Of Form) = openForms.Where(Function(openForm) openForm.GetType().Name = "MessageBoxForm").ToList()
+                                       For Each messageBox As Form In messageBoxes
+                                           messages += 1
+                                           messageBox.DialogResult = messageResult
+                                       Next
+                                       If messageBoxes.Count > 0 Then Return
+                                       For Each openForm As Form In openForms.Where(Function(candidate) candidate.Modal And Not answered.Contains(candidate))
+                                           answered.Add(openForm)
+                                           ' Answered outside the tick: the timer does not tick again while its handler runs.
+                                           openForm.BeginInvoke(answer, openForm)
                                        Next
                                    End Sub
             timer.Start()
