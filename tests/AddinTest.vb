@@ -41,17 +41,19 @@ Public MustInherit Class AddinTest
 
     ''' <summary>
     ''' Runs the action. Each message box that opens meanwhile is closed with messageResult;
-    ''' once none is open, each other modal window is handed to answer once. Returns how many message boxes were shown.
+    ''' once none is open, each other modal window is handed to answer once. Returns the texts of the
+    ''' message boxes.
     ''' </summary>
-    Protected Shared Function RunModal(ByVal action As Action, Optional ByVal answer As Action(Of Form) = Nothing, Optional ByVal messageResult As DialogResult = DialogResult.OK) As Integer
-        Dim messages As Integer = 0
+    Protected Shared Function RunModal(ByVal action As Action, Optional ByVal answer As Action(Of Form) = Nothing, Optional ByVal messageResult As DialogResult = DialogResult.OK) As List(Of String)
+        Dim messages As New List(Of String)
         Dim answered As New List(Of Form)
         Using timer As New Timer With {.Interval = 200}
             AddHandler timer.Tick, Sub()
                                        Dim openForms As List(Of Form) = System.Windows.Forms.Application.OpenForms.Cast(Of Form).ToList()
                                        Dim messageBoxes As List(Of Form) = openForms.Where(Function(openForm) openForm.GetType().Name = "MessageBoxForm").ToList()
-                                       For Each messageBox As Form In messageBoxes
-                                           messages += 1
+                                       For Each messageBox As Form In messageBoxes.Except(answered)
+                                           answered.Add(messageBox)
+                                           messages.Add(CStr(messageBox.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(messageBox)))
                                            messageBox.DialogResult = messageResult
                                        Next
                                        If messageBoxes.Count > 0 Then Return

@@ -17,7 +17,7 @@ Public Class LoadTests
     Public Sub BrokenShowWelcomeConfGivesTheErrorAndDisablesTheButton()
         WriteConfigFile("show_welcome.conf", "vielleicht")
 
-        Assert.Equal(1, RunModal(Sub() Load("Blatt1")))
+        Assert.Equal({My.Resources.error1 & vbCrLf & My.Resources.error2}, RunModal(Sub() Load("Blatt1")))
         Assert.True(global_var.readConfFailed)
         Assert.False(global_var.button1.ButtonDef.Enabled)
         Assert.False(global_var.splashScreenInstance.Visible)

@@ -26,7 +26,7 @@ Public Class ResizeTests
     End Sub
 
     ''' <summary>Opens the dialog as a click on the button does, selects a format and sheets, and clicks OK or Close.</summary>
-    Private Function Resize(ByVal format As Integer, ByVal sheets As Integer(), ByVal clickOK As Boolean, Optional ByVal check As Action(Of formatDialog) = Nothing) As Integer
+    Private Function Resize(ByVal format As Integer, ByVal sheets As Integer(), ByVal clickOK As Boolean, Optional ByVal check As Action(Of formatDialog) = Nothing) As List(Of String)
         Return RunModal(Sub() global_var.button1.ButtonDef.Execute(),
                         Sub(form)
                             Dim dialog As formatDialog = CType(form, formatDialog)
@@ -103,7 +103,7 @@ Public Class ResizeTests
     Public Sub AnUnknownSizeCodeGivesError4AndChangesNoFurtherSheet()
         LoadHandWritten("Blatt1", "Blatt2")
 
-        Assert.Equal(1, Resize(3, {0, 1}, True))
+        Assert.Equal({My.Resources.error4}, Resize(3, {0, 1}, True))
 
         Assert.Equal(Inventor.DrawingSheetSizeEnum.kA4DrawingSheetSize, Sheet("Blatt1").Size)
         Assert.Equal("Default Border", Sheet("Blatt2").Border.Name)
@@ -115,7 +115,7 @@ Public Class ResizeTests
         Load()
         Dim leftOpen As Boolean = False
 
-        Assert.Equal(1, RunModal(Sub() global_var.button1.ButtonDef.Execute(), Sub(form)
+        Assert.Equal({"Please add a sheet before using the app."}, RunModal(Sub() global_var.button1.ButtonDef.Execute(), Sub(form)
                                                                                 leftOpen = True
                                                                                 form.Close()
                                                                             End Sub))
@@ -127,7 +127,7 @@ Public Class ResizeTests
         Load("Blatt1")
         global_var.readConfFailed = True
 
-        Assert.Equal(1, RunModal(Sub() global_var.button1.ButtonDef.Execute(), Sub(form) form.Close()))
+        Assert.Equal({My.Resources.error1 & vbCrLf & My.Resources.error2}, RunModal(Sub() global_var.button1.ButtonDef.Execute(), Sub(form) form.Close()))
         Assert.False(global_var.button1.ButtonDef.Enabled)
     End Sub
 
