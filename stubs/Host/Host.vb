@@ -68,6 +68,10 @@ Public Module Host
         Catch ex As Exception
             Console.Error.WriteLine("The add-in failed at unload: " & ex.Message)
         End Try
+        ' The add-in's windows that are still open close with the host.
+        For Each openForm As Form In Application.OpenForms.Cast(Of Form).ToList()
+            openForm.Dispose()
+        Next
     End Sub
 
 End Module
