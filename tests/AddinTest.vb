@@ -40,11 +40,11 @@ Public MustInherit Class AddinTest
     End Function
 
     ''' <summary>
-    ''' Runs the action. Each message box that opens meanwhile is closed with messageResult;
+    ''' Runs the action. Each message box that opens meanwhile (Mono's MessageBoxForm) is closed with OK;
     ''' once none is open, each other modal window is handed to answer once. Returns the texts of the
     ''' message boxes.
     ''' </summary>
-    Protected Shared Function RunModal(ByVal action As Action, Optional ByVal answer As Action(Of Form) = Nothing, Optional ByVal messageResult As DialogResult = DialogResult.OK) As List(Of String)
+    Protected Shared Function RunModal(ByVal action As Action, Optional ByVal answer As Action(Of Form) = Nothing) As List(Of String)
         Dim messages As New List(Of String)
         Dim answered As New List(Of Form)
         Using timer As New Timer With {.Interval = 200}
@@ -54,7 +54,7 @@ Public MustInherit Class AddinTest
                                        For Each messageBox As Form In messageBoxes.Except(answered)
                                            answered.Add(messageBox)
                                            messages.Add(CStr(messageBox.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(messageBox)))
-                                           messageBox.DialogResult = messageResult
+                                           messageBox.DialogResult = DialogResult.OK
                                        Next
                                        If messageBoxes.Count > 0 Then Return
                                        For Each openForm As Form In openForms.Where(Function(candidate) candidate.Modal And Not answered.Contains(candidate))
