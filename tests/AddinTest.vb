@@ -35,10 +35,6 @@ Public MustInherit Class AddinTest
         File.WriteAllText(Path.Combine(ConfigDir, name), text)
     End Sub
 
-    Protected Function PanelButtons() As Inventor.CommandControls
-        Return App.UserInterfaceManager.Ribbons("Drawing").RibbonTabs("id_TabPlaceViews").RibbonPanels("id_PanelD_PlaceViewsModify").CommandControls
-    End Function
-
     ''' <summary>
     ''' Runs the action. Each message box that opens meanwhile (Mono's MessageBoxForm) is closed with OK;
     ''' once none is open, each other modal window is handed to answer once. Returns the texts of the

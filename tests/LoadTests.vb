@@ -9,7 +9,7 @@ Public Class LoadTests
         Assert.Equal("250", global_var.configArray(4, 2))
         Assert.Equal("True", File.ReadAllText(Path.Combine(ConfigDir, "show_welcome.conf")).Trim())
         Assert.True(global_var.splashScreenInstance.Visible)
-        Assert.Same(global_var.button1.ButtonDef, PanelButtons().Single())
+        Assert.Same(global_var.button1.ButtonDef, Host.PanelButtons(App).Single())
         Assert.True(global_var.button1.ButtonDef.Enabled)
     End Sub
 

@@ -19,6 +19,13 @@ Public Class ResizeTests
         Return App.ActiveDocument.Sheets(name)
     End Function
 
+    ''' <summary>The sheet is still as the host program made it.</summary>
+    Private Sub AssertUnchanged(ByVal name As String)
+        Assert.Equal(Inventor.DrawingSheetSizeEnum.kA4DrawingSheetSize, Sheet(name).Size)
+        Assert.Equal("Default Border", Sheet(name).Border.Name)
+        Assert.Equal("DIN", Sheet(name).TitleBlock.Name)
+    End Sub
+
     Private Sub LoadHandWritten(ByVal ParamArray sheetNames As String())
         WriteConfigFile("format_config.xml", HandWrittenConfig)
         WriteConfigFile("show_welcome.conf", "False")
@@ -56,7 +63,7 @@ Public Class ResizeTests
             Assert.Equal("A3-P", Sheet(name).Border.Name)
             Assert.Equal(Inventor.TitleBlockLocationEnum.kBottomRightPosition, Sheet(name).TitleBlock.Position)
         Next
-        Assert.Equal(Inventor.DrawingSheetSizeEnum.kA4DrawingSheetSize, Sheet("Blatt3").Size)
+        AssertUnchanged("Blatt3")
     End Sub
 
     <Fact>
@@ -65,9 +72,7 @@ Public Class ResizeTests
 
         Resize(2, {0}, False)
 
-        Assert.Equal(Inventor.DrawingSheetSizeEnum.kA4DrawingSheetSize, Sheet("Blatt1").Size)
-        Assert.Equal("Default Border", Sheet("Blatt1").Border.Name)
-        Assert.Equal("DIN", Sheet("Blatt1").TitleBlock.Name)
+        AssertUnchanged("Blatt1")
     End Sub
 
     <Fact>
@@ -106,8 +111,7 @@ Public Class ResizeTests
         Assert.Equal({My.Resources.error4}, Resize(3, {0, 1}, True))
 
         Assert.Equal(Inventor.DrawingSheetSizeEnum.kA4DrawingSheetSize, Sheet("Blatt1").Size)
-        Assert.Equal("Default Border", Sheet("Blatt2").Border.Name)
-        Assert.Equal("DIN", Sheet("Blatt2").TitleBlock.Name)
+        AssertUnchanged("Blatt2")
     End Sub
 
     <Fact>

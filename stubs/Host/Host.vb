@@ -26,6 +26,11 @@ Public Module Host
         Return app
     End Function
 
+    ''' <summary>The buttons that the add-in placed on its panel.</summary>
+    Public Function PanelButtons(ByVal app As Inventor.Application) As Inventor.CommandControls
+        Return app.UserInterfaceManager.Ribbons("Drawing").RibbonTabs("id_TabPlaceViews").RibbonPanels("id_PanelD_PlaceViewsModify").CommandControls
+    End Function
+
     ''' <summary>One line for a sheet: name, size, orientation, width and height, border, title block.</summary>
     Public Function DescribeSheet(ByVal sheet As Inventor.Sheet) As String
         Dim border As String = If(sheet.Border Is Nothing, "-", sheet.Border.Name)
@@ -52,7 +57,7 @@ Public Module Host
                                               button.Enabled = CType(button.Tag, Inventor.ButtonDefinition).Enabled
                                           Next
                                       End Sub
-        For Each definition As Inventor.ButtonDefinition In app.UserInterfaceManager.Ribbons("Drawing").RibbonTabs("id_TabPlaceViews").RibbonPanels("id_PanelD_PlaceViewsModify").CommandControls
+        For Each definition As Inventor.ButtonDefinition In PanelButtons(app)
             Dim button As New Button With {.Text = definition.DisplayName, .Tag = definition, .AutoSize = True}
             AddHandler button.Click, Sub()
                                          definition.Execute()
