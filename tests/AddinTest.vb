@@ -20,8 +20,7 @@ Public MustInherit Class AddinTest
 
     Protected Sub Load(ByVal ParamArray sheetNames As String())
         App = Host.CreateApplication(sheetNames)
-        Addin = New AdvancedDrawingResizer()
-        Addin.Activate(New Inventor.ApplicationAddInSite With {.Application = App}, True)
+        Addin = Host.LoadAddin(App, Nothing)
     End Sub
 
     ''' <summary>Unloads the add-in. Releasing the stand-in's button definition, which is no COM object, throws at the end.</summary>

@@ -1,6 +1,7 @@
 ' Stand-in for the CAD host program. It builds a drawing with the sheets named on the command line
 ' and the ribbon panel that the add-in uses, loads the add-in as the host does, and shows one
-' window with the add-in's buttons and each sheet's state. Closing the window unloads the add-in.
+' window with the add-in's buttons and each sheet's state. Closing the window unloads the add-in
+' and keeps the panel's controls, by internal name, for the next start (KeptControlsFile).
 
 Public Module Host
 
@@ -38,10 +39,27 @@ Public Module Host
         Return String.Format("{0}: {1}, {2}, {3} x {4}, border {5}, title block {6}", sheet.Name, sheet.Size, sheet.Orientation, sheet.Width, sheet.Height, border, titleBlock)
     End Function
 
+    ''' <summary>Where the host keeps the panel's controls between starts; delete it to start as on the first load ever.</summary>
+    Public ReadOnly KeptControlsFile As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "HostStandIn", "ribbon_controls.txt")
+
+    ''' <summary>
+    ''' Loads the add-in as the host does. With no kept controls it is the add-in's first load ever
+    ''' (loaded1stTime True). Otherwise loaded1stTime is False, and the panel gets back each kept
+    ''' control whose internal name a button definition of this session has; the others are lost.
+    ''' </summary>
+    Public Function LoadAddin(ByVal app As Inventor.Application, ByVal keptControls As String()) As AdvancedDrawingResizer
+        Dim addin As New AdvancedDrawingResizer()
+        addin.Activate(New Inventor.ApplicationAddInSite With {.Application = app}, keptControls Is Nothing)
+        For Each internalName As String In If(keptControls, {})
+            Dim definition As Inventor.ButtonDefinition = app.CommandManager.ControlDefinitions.Find(Function(candidate) candidate.InternalName = internalName)
+            If definition IsNot Nothing Then PanelButtons(app).AddButton(definition)
+        Next
+        Return addin
+    End Function
+
     Public Sub Main(ByVal args As String())
         Dim app As Inventor.Application = CreateApplication(args)
-        Dim addin As Inventor.ApplicationAddInServer = New AdvancedDrawingResizer()
-        addin.Activate(New Inventor.ApplicationAddInSite With {.Application = app}, True)
+        Dim addin As Inventor.ApplicationAddInServer = LoadAddin(app, If(File.Exists(KeptControlsFile), File.ReadAllLines(KeptControlsFile), Nothing))
 
         Dim window As New Form With {.Text = "Drawing (host stand-in)", .Width = 760, .Height = 360}
         Dim sheetList As New ListBox With {.Dock = DockStyle.Fill}
@@ -68,6 +86,8 @@ Public Module Host
         refreshWindow()
         Application.Run(window)
 
+        Directory.CreateDirectory(Path.GetDirectoryName(KeptControlsFile))
+        File.WriteAllLines(KeptControlsFile, PanelButtons(app).Select(Function(definition) definition.InternalName))
         Try
             addin.Deactivate()
         Catch ex As Exception

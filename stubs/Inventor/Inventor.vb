@@ -59,9 +59,14 @@ Namespace Inventor
         Public ReadOnly Property ControlDefinitions As New ControlDefinitions
     End Class
 
+    ''' <summary>The button definitions of this session, in the order they were added.</summary>
     Public Class ControlDefinitions
+        Inherits List(Of ButtonDefinition)
+
         Public Function AddButtonDefinition(ByVal DisplayName As String, ByVal InternalName As String, ByVal Classification As CommandTypesEnum, ByVal ClientId As String, ByVal DescriptionText As String, ByVal ToolTipText As String, ByVal StandardIcon As Object, ByVal LargeIcon As Object, ByVal ButtonDisplay As ButtonDisplayEnum) As ButtonDefinition
-            Return New ButtonDefinitionObject With {.DisplayName = DisplayName, .InternalName = InternalName, .ClientId = ClientId}
+            Dim definition As New ButtonDefinitionObject With {.DisplayName = DisplayName, .InternalName = InternalName, .ClientId = ClientId}
+            Add(definition)
+            Return definition
         End Function
     End Class
 
