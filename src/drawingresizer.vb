@@ -46,10 +46,10 @@ Public Class AdvancedDrawingResizer
             'INIT:
             Dim icon As Icon = New Icon(System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream("drawingresizer_icon.ico"))
 
-            ' CR LF splits the label over two lines. A new Guid in the internal name makes it
-            ' different on every load.
+            ' CR LF splits the label over two lines. The class id in the internal name keeps it
+            ' the same on every load, so the ribbon control kept from the first load still finds it.
             global_var.button1 = New InventorButton("Advanced" & Chr(13) & Chr(10) & "Drawing Resizer", _
-                                                 "AdvancedDrawingResizer.Button_" & Guid.NewGuid.ToString, _
+                                                 "AdvancedDrawingResizer.Button_" & AddinGlobal.ClassId, _
                                                  My.Resources.button_tooltip, My.Resources.button_tooltip, _
                                                  icon, icon, _
                                                  CommandTypesEnum.kShapeEditCmdType, _
@@ -60,18 +60,19 @@ Public Class AdvancedDrawingResizer
             global_var.button1.Execute = AddressOf ButtonActions.Button1_Execute
 
 
-            ' Config reading, the welcome screen and ribbon placement happen only on the first
-            ' load.
+            'GLOBAL_VARS:
+            global_var._invApp = AddinGlobal.InventorApp
+            global_var.splashScreenInstance = New welcomeScreen()
+
+
+            'read XML config
+
+            'INITIALIZATION:
+            readXMLconf()
+
+            ' Ribbon placement happens only on the first load; on later loads the host keeps the
+            ' control.
             If loaded1stTime = True Then
-                'GLOBAL_VARS:
-                global_var._invApp = AddinGlobal.InventorApp
-                global_var.splashScreenInstance = New welcomeScreen()
-
-
-                'read XML config
-
-                'INITIALIZATION:
-                readXMLconf()
                 Dim userInterfaceManager As UserInterfaceManager
 
                 userInterfaceManager = AddinGlobal.InventorApp.UserInterfaceManager

@@ -24,6 +24,25 @@ Public Class LoadTests
     End Sub
 
     <Fact>
+    Public Sub ALaterLoadReadsTheConfigShowsTheWelcomeScreenAndTheKeptControlOpensTheDialog()
+        Load("Blatt1")
+        Dim keptControls As String() = Host.PanelButtons(App).Select(Function(definition) definition.InternalName).ToArray()
+        Unload()
+
+        App = Host.CreateApplication({"Blatt2"})
+        Addin = Host.LoadAddin(App, keptControls)
+        Dim listed As String() = Nothing
+        RunModal(Sub() Host.PanelButtons(App).Single().Execute(), Sub(form)
+                                                                      Dim dialog As formatDialog = CType(form, formatDialog)
+                                                                      listed = dialog.listFormats.Items.Cast(Of ListViewItem).Select(Function(item) item.Text.Trim()).Concat(dialog.listSheets.Items.Cast(Of String)).ToArray()
+                                                                      dialog.Close()
+                                                                  End Sub)
+
+        Assert.Equal({"A4-landscape", "A3-landscape", "A3-portrait", "A0-landscape", "Custom", "Blatt2"}, listed)
+        Assert.True(global_var.splashScreenInstance.Visible)
+    End Sub
+
+    <Fact>
     Public Sub UnloadResetsTheSharedState()
         Load("Blatt1")
         Dim welcome As welcomeScreen = global_var.splashScreenInstance
