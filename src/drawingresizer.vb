@@ -412,27 +412,28 @@ Public Class AdvancedDrawingResizer
                 '/SHOW SPLASH SCREEN ON FIRST ACTIVITY
 
             Else 'try to get var from file...
-                Dim sr As StreamReader = New StreamReader(user_app_settings_dir + "\show_welcome.conf")
-                Dim line As String = ""
-                Dim arrText As ArrayList = New ArrayList()
+                Using sr As StreamReader = New StreamReader(user_app_settings_dir + "\show_welcome.conf")
+                    Dim line As String = ""
+                    Dim arrText As ArrayList = New ArrayList()
 
-                Do
-                    line = sr.ReadLine()
-                    ' Only the first line is used; Exit Do stops reading after it.
-                    If Not line Is Nothing Then
-                        ' Convert.ToBoolean accepts "True" or "False" in any case. Any other text,
-                        ' including a blank first line, throws FormatException and ends in the
-                        ' outer Catch with the button disabled. A file with no lines leaves
-                        ' showSplash unchanged.
-                        Dim show_splash As Boolean = Convert.ToBoolean(line)
-                        global_var.showSplash = show_splash
-                        Exit Do
-                    End If
-                Loop Until line Is Nothing
+                    Do
+                        line = sr.ReadLine()
+                        ' Only the first line is used; Exit Do stops reading after it.
+                        If Not line Is Nothing Then
+                            ' Convert.ToBoolean accepts "True" or "False" in any case. Any other text,
+                            ' including a blank first line, throws FormatException and ends in the
+                            ' outer Catch with the button disabled. A file with no lines leaves
+                            ' showSplash unchanged.
+                            Dim show_splash As Boolean = Convert.ToBoolean(line)
+                            global_var.showSplash = show_splash
+                            Exit Do
+                        End If
+                    Loop Until line Is Nothing
 
 
-                sr.Close()
-                sr.Dispose()
+                    sr.Close()
+                    sr.Dispose()
+                End Using
 
                 'SHOW SPLASH SCREEN ON FIRST ACTIVITY
                 If global_var.showSplash = True Then
@@ -470,7 +471,7 @@ Public Class AdvancedDrawingResizer
             global_var.config_written = False
             global_var.defFilePath = ""
             global_var.showSplash = False
-            Array.Clear(global_var.configArray, 0, global_var.configArray.Length)
+            If global_var.configArray IsNot Nothing Then Array.Clear(global_var.configArray, 0, global_var.configArray.Length)
             global_var.splashScreenInstance.Dispose()
             global_var.button1 = Nothing
 
