@@ -26,7 +26,7 @@ Public Class LoadTests
     <Fact>
     Public Sub ALaterLoadReadsTheConfigShowsTheWelcomeScreenAndTheKeptControlOpensTheDialog()
         Load("Blatt1")
-        Dim keptControls As String() = Host.PanelButtons(App).Select(Function(definition) definition.InternalName).ToArray()
+        Dim keptControls As String() = Host.KeptControls(App)
         Unload()
 
         App = Host.CreateApplication({"Blatt2"})

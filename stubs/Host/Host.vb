@@ -42,6 +42,11 @@ Public Module Host
     ''' <summary>Where the host keeps the panel's controls between starts; delete it to start as on the first load ever.</summary>
     Public ReadOnly KeptControlsFile As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "HostStandIn", "ribbon_controls.txt")
 
+    ''' <summary>What the host keeps of the panel for the next start: the internal names of its controls.</summary>
+    Public Function KeptControls(ByVal app As Inventor.Application) As String()
+        Return PanelButtons(app).Select(Function(definition) definition.InternalName).ToArray()
+    End Function
+
     ''' <summary>
     ''' Loads the add-in as the host does. With no kept controls it is the add-in's first load ever
     ''' (loaded1stTime True). Otherwise loaded1stTime is False, and the panel gets back each kept
@@ -87,7 +92,7 @@ Public Module Host
         Application.Run(window)
 
         Directory.CreateDirectory(Path.GetDirectoryName(KeptControlsFile))
-        File.WriteAllLines(KeptControlsFile, PanelButtons(app).Select(Function(definition) definition.InternalName))
+        File.WriteAllLines(KeptControlsFile, KeptControls(app))
         Try
             addin.Deactivate()
         Catch ex As Exception
