@@ -14,7 +14,7 @@ Public Class formatDialog
     End If
     If readConfFailed Then
       MsgBox(My.Resources.error1 & vbCrLf & My.Resources.error2, MsgBoxStyle.Critical)
-      CType(button1.ButtonDef, ButtonDefinitionObject).Enabled = False
+      button1.ButtonDef.Enabled = False
       Me.closeIt()
     Else
       readConfig()
@@ -167,7 +167,7 @@ Public Class formatDialog
           sheet.Width = inventorUnitW
           sheet.Height = inventorUnitH
         Else
-          Select Case CStr(configArray(listSelFormats, 7))
+          Select Case configArray(listSelFormats, 7)
             Case "portrait"
               sheet.Orientation = PageOrientationTypeEnum.kPortraitPageOrientation
             Case "landscape"

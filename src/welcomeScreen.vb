@@ -84,7 +84,7 @@ Public Class welcomeScreen
 
                 MsgBox(My.Resources.deleteconfig_success, MsgBoxStyle.Information, "Advanced Drawing Resizer")
             Catch ex As Exception
-                MsgBox(My.Resources.deleteconfig_error & vbNewLine & ex.Message.ToString, MsgBoxStyle.Critical, "Advanced Drawing Resizer")
+                MsgBox(My.Resources.deleteconfig_error & vbNewLine & ex.Message, MsgBoxStyle.Critical, "Advanced Drawing Resizer")
             End Try
 
         End If

@@ -64,7 +64,7 @@ Namespace Inventor
         Inherits List(Of ButtonDefinition)
 
         Public Function AddButtonDefinition(ByVal DisplayName As String, ByVal InternalName As String, ByVal Classification As CommandTypesEnum, ByVal ClientId As String, ByVal DescriptionText As String, ByVal ToolTipText As String, ByVal StandardIcon As Object, ByVal LargeIcon As Object, ByVal ButtonDisplay As ButtonDisplayEnum) As ButtonDefinition
-            Dim definition As New ButtonDefinitionObject With {.DisplayName = DisplayName, .InternalName = InternalName, .ClientId = ClientId}
+            Dim definition As New ButtonDefinition With {.DisplayName = DisplayName, .InternalName = InternalName, .ClientId = ClientId}
             Add(definition)
             Return definition
         End Function
@@ -82,10 +82,6 @@ Namespace Inventor
         Public Sub Execute()
             RaiseEvent OnExecute()
         End Sub
-    End Class
-
-    Public Class ButtonDefinitionObject
-        Inherits ButtonDefinition
     End Class
 
     Public Class DrawingDocument
