@@ -48,7 +48,7 @@ Public Class AdvancedDrawingResizer
 
             ' CR LF splits the label over two lines. The class id in the internal name keeps it
             ' the same on every load, so the ribbon control kept from the first load still finds it.
-            global_var.button1 = New InventorButton("Advanced" & Chr(13) & Chr(10) & "Drawing Resizer", _
+            global_var.button1 = New InventorButton("Advanced" & vbCrLf & "Drawing Resizer", _
                                                  "AdvancedDrawingResizer.Button_" & AddinGlobal.ClassId, _
                                                  My.Resources.button_tooltip, My.Resources.button_tooltip, _
                                                  icon, icon, _
@@ -318,7 +318,7 @@ Public Class AdvancedDrawingResizer
                 Catch ex As Exception
 
                     global_var.readConfFailed = True
-                    MsgBox(My.Resources.error1 + Chr(13) + Chr(10) + My.Resources.error2, MsgBoxStyle.Critical)
+                    MsgBox(My.Resources.error1 + vbCrLf + My.Resources.error2, MsgBoxStyle.Critical)
                     global_var.button1.ButtonDef.Enabled = False
                     ' Exit Sub skips loading and the splash check. button1 is already created in
                     ' Activate before this runs, so ButtonDef can be disabled here.
@@ -452,7 +452,7 @@ Public Class AdvancedDrawingResizer
             ' Any failure while reading the file leaves the add-in loaded but with its button
             ' disabled.
             global_var.readConfFailed = True
-            MsgBox(My.Resources.error1 + Chr(13) + Chr(10) + My.Resources.error2, MsgBoxStyle.Critical)
+            MsgBox(My.Resources.error1 + vbCrLf + My.Resources.error2, MsgBoxStyle.Critical)
             global_var.button1.ButtonDef.Enabled = False
             Exit Sub
 
