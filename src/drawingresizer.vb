@@ -414,7 +414,6 @@ Public Class AdvancedDrawingResizer
             Else 'try to get var from file...
                 Using sr As StreamReader = New StreamReader(user_app_settings_dir + "\show_welcome.conf")
                     Dim line As String = ""
-                    Dim arrText As ArrayList = New ArrayList()
 
                     Do
                         line = sr.ReadLine()
