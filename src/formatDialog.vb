@@ -5,7 +5,7 @@ Public Class formatDialog
   Dim isTrial As Boolean = False
   Dim applied As Boolean = False
   Dim selOK As Boolean = False
-  Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+  Private Sub formatDialog_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     If isTrial = True Then
       Me.panelTrial.Visible = True
