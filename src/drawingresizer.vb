@@ -428,10 +428,6 @@ Public Class AdvancedDrawingResizer
                             Exit Do
                         End If
                     Loop Until line Is Nothing
-
-
-                    sr.Close()
-                    sr.Dispose()
                 End Using
 
                 'SHOW SPLASH SCREEN ON FIRST ACTIVITY
